@@ -55,11 +55,11 @@ Public Class PatternEdit
         For i = 0 To pagePerByte
             If (positionIndex + i) < 20000 Then
                 If Circle.Checked Then
-                    patEdit(i).ImageForm = PortView.ByteEdit.bitmapForm.Circle
+                    patEdit(i).ImageForm = PortView.ByteEdit.ImageFormType.CIRCLE
                 ElseIf Rectangle.Checked Then
-                    patEdit(i).ImageForm = PortView.ByteEdit.bitmapForm.Rect
+                    patEdit(i).ImageForm = PortView.ByteEdit.ImageFormType.RECTANGLE
                 Else
-                    patEdit(i).ImageForm = PortView.ByteEdit.bitmapForm.Square
+                    patEdit(i).ImageForm = PortView.ByteEdit.ImageFormType.SQUARE
                 End If
 
                 patEdit(i).ValuePosition = positionIndex + i

@@ -50,10 +50,14 @@ Public Class ByteEdit
         End Set
     End Property
 
-    Public ReadOnly Property ImageSize() As Size
+    Public Property ImageSize() As Size
         Get
             Return m_imageSize
         End Get
+        Set(ByVal value As Size)
+            m_imageSize = value
+            LayoutComponent()
+        End Set
     End Property
 
     Public Property ImageGap() As Integer

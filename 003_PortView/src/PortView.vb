@@ -105,10 +105,14 @@ Public Class PortView
         End Set
     End Property
 
-    Public ReadOnly Property ImageSize() As Size
+    Public Property ImageSize() As Size
         Get
             ImageSize = m_imageSize
         End Get
+        Set(ByVal Value As Size)
+            m_imageSize = Value
+            LayoutComponent()
+        End Set
     End Property
 
     Public Property ImageGap() As Integer
