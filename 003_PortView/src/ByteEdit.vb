@@ -83,6 +83,19 @@ Public Class ByteEdit
         End Set
     End Property
 
+    Public Sub New()
+        InitializeComponent()
+
+        ' Address decimal, address "(&H....)", value decimal, value "(&H..)".
+        Dim widths() As Integer = {36, 54, 24, 42}
+        For i As Integer = 0 To 3
+            m_label(i) = New Label()
+            m_label(i).Width = widths(i)
+            m_label(i).TextAlign = If(i Mod 2 = 0, ContentAlignment.MiddleRight, ContentAlignment.MiddleLeft)
+            Me.Controls.Add(m_label(i))
+        Next
+    End Sub
+
     Private Sub PortView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LayoutComponent()
     End Sub

@@ -170,6 +170,22 @@ Public Class PortView
 #End Region
 
 #Region "Class Initialize"
+    Public Sub New()
+        InitializeComponent()
+
+        ' Bit 0 is Label1 / PictureBox1 (Tag "0"), drawn rightmost; bit 7 is Label8 / PictureBox8.
+        m_bitLabel = New Label() {Label1, Label2, Label3, Label4, Label5, Label6, Label7, Label8}
+        m_bitImage = New PictureBox() {PictureBox1, PictureBox2, PictureBox3, PictureBox4, PictureBox5, PictureBox6, PictureBox7, PictureBox8}
+
+        ' The designer's layout: 32x32 images 40 apart, labels above them. Fields, not properties,
+        ' because a derived LayoutComponent may use controls that its constructor has not made yet.
+        m_imageSize = New Size(32, 32)
+        m_imageGap = 8
+        m_labelGap = 4
+        m_labelEnable = True
+        m_labelPosition = True
+    End Sub
+
     Private Sub PortView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Layout runs on Load so that property values assigned before display take effect.
         LayoutComponent()
