@@ -1,25 +1,6 @@
-Imports System.Reflection
 Imports PortView
 
 Public Class PortViewTests
-    Friend Shared Function Fill(c As Color) As Bitmap
-        Dim b As New Bitmap(16, 16)
-        Using g = Graphics.FromImage(b)
-            g.Clear(c)
-        End Using
-        Return b
-    End Function
-
-    ''' <summary>The colour that a bit's picture box shows now.</summary>
-    Friend Shared Function Shown(view As PortView.PortView, bit As Integer) As Color
-        Return CType(CType(view.Controls("PictureBox" & (bit + 1)), PictureBox).Image, Bitmap).GetPixel(8, 8)
-    End Function
-
-    ''' <summary>Calls a control's protected On... method, as Windows Forms does for a user's action.</summary>
-    Friend Shared Sub Raise(c As Control, name As String, e As EventArgs)
-        c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
-    End Sub
-
     Private Shared Function Texts(c As Control) As List(Of String)
         Return c.Controls.Cast(Of Control)().Select(Function(x) x.Text).ToList()
     End Function
@@ -46,7 +27,7 @@ Public Class PortViewTests
         Dim view As New PortView.PortView()
         Dim got As Integer = -1
         AddHandler view.PortValueChanged, Sub(s, bit) got = bit
-        Raise(view.Controls("PictureBox6"), "OnClick", EventArgs.Empty)
+        ClickBit(view, 5)
         Assert.Equal(5, got)
     End Sub
 

@@ -138,6 +138,8 @@ Public Class PortView
     End Property
 
     Public Sub ImageAdd(ByVal key As String, ByVal value As Image)
+        ' A key added again replaces its image, as Sample3's device choice does with "BitOn".
+        ImageList1.Images.RemoveByKey(key)
         ImageList1.Images.Add(key, value)
     End Sub
 
