@@ -77,13 +77,7 @@ Public Class Sample3Tests
 
     <Fact>
     Public Sub AutoPatternSpeedMirrorComplementAndWrap()
-        Dim a As New AutoPattern()
-        a.PortPatternSize = 3
-        a.PortPattern(0) = &H10 : a.PortPattern(1) = &H3 : a.PortPattern(2) = &H1
-        Assert.Equal(CByte(&H3), a.TimeTick(&H0))
-        Assert.Equal(CByte(&H80), a.TimeTick(&H20))
-        Assert.Equal(CByte(&HEF), a.TimeTick(&H10))
-        Assert.Equal({&H10, &H10, &H10, &H3}, Enumerable.Range(0, 4).Select(Function(i) CInt(a.TimeTick(&HC))))
+        CheckAutoPatternRules(New AutoPattern())
     End Sub
 
     <Fact>

@@ -65,6 +65,17 @@ Friend Module Ui
         Assert.True(seen, typeName & " was not shown")
     End Sub
 
+    ''' <summary>The rules of either program's AutoPattern (the two are alike but for their tables).</summary>
+    Friend Sub CheckAutoPatternRules(a As Object)
+        a.PortPatternSize = 3
+        a.PortPattern(0) = &H10 : a.PortPattern(1) = &H3 : a.PortPattern(2) = &H1
+        Assert.Equal(CByte(&H3), a.TimeTick(&H0))
+        Assert.Equal(CByte(&H80), a.TimeTick(&H20))
+        Assert.Equal(CByte(&HEF), a.TimeTick(&H10))
+        ' Bits 2-3 both on: four ticks a step.
+        Assert.Equal({&H10, &H10, &H10, &H3}, Enumerable.Range(0, 4).Select(Function(i) CInt(a.TimeTick(&HC))))
+    End Sub
+
     ''' <summary>Clicks a button that opens a file dialog, and answers it with this file.</summary>
     Friend Sub ChooseFile(dialog As FileDialog, path As String, button As Button)
         dialog.FileName = path

@@ -254,8 +254,10 @@ Public Class Sample3
         val = e.ProgressPercentage
         ' 0 means the reader failed. Selecting index 0 ("Close") re-runs
         ' PortList_SelectedIndexChanged with the port already closed.
+        ' That handler then leaves DeviceList disabled, so the device choice is given back here.
         If val = 0 Then
             SerialPort1.Close()
+            DeviceList.Enabled = True
             PortList.SelectedIndex = 0
         ElseIf (val And &HF00) = &H100 Then
             PortBView.Value = CType(val And &HFF, Byte)
