@@ -41,7 +41,8 @@ Friend Class BoardSide
 
     ''' <summary>
     ''' Starts the stand-in with these switches and chooses its port in a program's list: the port
-    ''' opens, RB and RD go to the board, and its answers reach the views (PB is set apart first).
+    ''' opens, RB and RD go to the board, and its answers reach the views (PB is set apart first;
+    ''' the board's latch, 0, comes before its switches).
     ''' </summary>
     Friend Sub Connect(switches As Byte, list As ListBox, port As IO.Ports.SerialPort, pb As PortView.PortView, pd As PortView.PortView)
         StartBoard(switches.ToString("X2"))
@@ -50,7 +51,7 @@ Friend Class BoardSide
         Assert.True(port.IsOpen)
         Assert.Equal("RB", Received())
         Assert.Equal("RD", Received())
-        Pump(Function() pb.Value = 0 AndAlso pd.Value = switches)
+        Pump(Function() pd.Value = switches)
     End Sub
 
     ''' <summary>The next command that the stand-in printed, while the forms go on running.</summary>

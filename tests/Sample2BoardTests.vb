@@ -25,6 +25,7 @@ Public Class Sample2BoardTests
     <Fact>
     Public Sub ChoosingThePortShowsTheBoardAndCloseOrClosingTheWindowClosesIt()
         Connect(&H2C)
+        Assert.Equal(CByte(0), f.PortBView.Value)
         f.PortList.SelectedIndex = 0
         Assert.False(f.SerialPort1.IsOpen)
         f.PortList.SelectedItem = side.PortName

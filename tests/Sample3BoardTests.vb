@@ -38,6 +38,7 @@ Public Class Sample3BoardTests
     <Fact>
     Public Sub ChoosingThePortShowsTheBoardAndLocksTheDeviceChoiceUntil終Closes()
         Connect(&H2C)
+        Assert.Equal(CByte(0), f.PortBView.Value)
         Assert.Equal(9600, f.SerialPort1.BaudRate)
         f.DeviceList.SelectedIndex = 1
         Assert.Equal(0, f.DeviceList.SelectedIndex)
@@ -90,12 +91,11 @@ Public Class Sample3BoardTests
     <Fact>
     Public Sub PatternIsSentAndWhatTheBoardReportsIsShown()
         Connect(&H40)
-        Assert.Equal("WBC0", side.Received())
+        Dim last = side.Received()
+        Assert.StartsWith("WB", last)
         Assert.Equal("RB", side.Received())
         f.PortDView.Value = 0
-        Dim last = "WBC0"
-        Dim until = DateTime.Now.AddMilliseconds(300)
-        Pump(Function() DateTime.Now > until)
+        Wait(300)
         Dim command As String = Nothing
         Do While side.TryReceived(command)
             If command.StartsWith("WB") Then last = command

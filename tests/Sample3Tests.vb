@@ -29,8 +29,7 @@ Public Class Sample3Tests
     ''' <summary>Stops the auto pattern (PD bit 6 off) and lets the last reports through.</summary>
     Private Sub StopPattern()
         f.PortDView.Value = 0
-        Dim until = DateTime.Now.AddMilliseconds(150)
-        Pump(Function() DateTime.Now > until)
+        Wait(150)
     End Sub
 
     <Fact>

@@ -37,6 +37,12 @@ Friend Module Ui
         Loop
     End Sub
 
+    ''' <summary>Runs the message loop for this long.</summary>
+    Friend Sub Wait(ms As Integer)
+        Dim until = DateTime.Now.AddMilliseconds(ms)
+        Pump(Function() DateTime.Now > until)
+    End Sub
+
     ''' <summary>
     ''' Runs trigger, which opens a modal form of the named type, and act on that form once it shows;
     ''' act must close it. A failure in act closes the form and is thrown here.
