@@ -118,6 +118,10 @@ Public Class Sample3Tests
                   Raise(ed, "OnDoubleClick")
                   Assert.Equal(height, ed.Height)
                   Assert.True(ed.VScrollBar1.LargeChange < stretchedRows)
+                  ' Taller than 100 rows: a page keeps to the rows that the editor has.
+                  ed.Height = 2400
+                  Assert.Equal(99, ed.VScrollBar1.LargeChange)
+                  ed.Height = height
                   ed.VScrollBar1.Value = 100
                   Assert.Equal(100, Rows(ed)(0).ValuePosition)
                   Raise(ed, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))

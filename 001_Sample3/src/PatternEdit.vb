@@ -37,6 +37,9 @@ Public Class PatternEdit
         ' This is the number of rows that fit below the 2-pixel top margin. For example, a
         ' 362-pixel client area with 15-pixel rows gives 24.
         Dim newvalue As Integer = (EditPanel.ClientSize.Height - 2) \ patEdit(0).Height
+        ' UpdatePage fills pagePerByte + 1 of the MAX_PAGEPERBYTE rows, so a page holds at most
+        ' MAX_PAGEPERBYTE - 1.
+        If newvalue > MAX_PAGEPERBYTE - 1 Then newvalue = MAX_PAGEPERBYTE - 1
         If newvalue > 0 Then
             pagePerByte = newvalue
             VScrollBar1.LargeChange = pagePerByte
