@@ -116,4 +116,22 @@ Public Class Sample3BoardTests
         Pump(Function() Not f.SerialPort1.IsOpen AndAlso f.PortList.SelectedIndex = 0)
         Assert.True(f.DeviceList.Enabled)
     End Sub
+
+    <Fact>
+    Public Sub AReadErrorStillQueuedWhenAnotherPortIsChosenLeavesThatPortOpen()
+        Using other As New BoardSide()
+            ' A window started after the second port is made, so that its list holds that port.
+            Dim g As New Sample3.Sample3()
+            g.Show()
+            side.Connect(&H2C, g.PortList, g.SerialPort1, g.PortBView, g.PortDView)
+            side.Dispose()
+            ' The reader's failures wait for the UI thread while the user chooses the other port.
+            Threading.Thread.Sleep(100)
+            g.PortList.SelectedItem = other.PortName
+            Wait(300)
+            Dim stayedOpen = g.SerialPort1.IsOpen
+            g.Close()
+            Assert.True(stayedOpen)
+        End Using
+    End Sub
 End Class

@@ -9,6 +9,8 @@ Public Class Sample3
     Dim toolTipLabelTimer As Integer
     Private SerialPortWriteLock As New Object
     Dim recvMessage As String = ""
+    ' Counts the ports opened, so a read failure reported for an earlier port is told apart.
+    Dim portOpenCount As Integer
 
     Public Sub New()
         MyBase.New()
@@ -137,6 +139,7 @@ Public Class Sample3
                 End If
 
                 SerialPort1.Open()
+                portOpenCount += 1
 
                 ' 初期化
                 SerialPort1.Write(vbCr)
@@ -189,6 +192,7 @@ Public Class Sample3
 
         Do While ThreadContinue
             If SerialPort1.IsOpen Then
+                Dim openCount As Integer = portOpenCount
                 Try
                     '-B00FF
                     Do While ThreadContinue
@@ -230,9 +234,9 @@ Public Class Sample3
                 Catch ex As TimeoutException
                     Thread.Sleep(20)
                 Catch ex As System.Exception
-                    ' Any error other than a timeout is sent as 0, and the UI thread then closes
-                    ' the port.
-                    BackgroundWorker1.ReportProgress(0)
+                    ' Any error other than a timeout is sent as 0, with the port it came from, and
+                    ' the UI thread then closes that port if it is still the open one.
+                    BackgroundWorker1.ReportProgress(0, openCount)
                 End Try
             Else
                 Thread.Sleep(50)
@@ -255,7 +259,8 @@ Public Class Sample3
         ' 0 means the reader failed. Selecting index 0 ("Close") re-runs
         ' PortList_SelectedIndexChanged with the port already closed.
         ' That handler then leaves DeviceList disabled, so the device choice is given back here.
-        If val = 0 Then
+        ' A failure of a port that has been closed since then is left alone.
+        If val = 0 AndAlso CInt(e.UserState) = portOpenCount Then
             SerialPort1.Close()
             DeviceList.Enabled = True
             PortList.SelectedIndex = 0
