@@ -85,6 +85,7 @@ Public Class Sample3Tests
         Modal("PatternEdit", AddressOf f.EditButton.PerformClick,
               Sub(d)
                   Dim ed = CType(d, PatternEdit)
+                  Assert.True(ed.ClientRectangle.Contains(ed.Panel3.Bounds))
                   ed.Square.Checked = True
                   Assert.Equal(ByteEdit.ImageFormType.SQUARE, CType(Rows(ed)(0).ImageForm, ByteEdit.ImageFormType))
                   ClickRow(Rows(ed)(1), 0)

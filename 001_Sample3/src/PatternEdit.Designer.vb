@@ -99,7 +99,7 @@ Partial Class PatternEdit
         Me.VScrollBar1.Location = New System.Drawing.Point(388, 0)
         Me.VScrollBar1.Maximum = 10000
         Me.VScrollBar1.Name = "VScrollBar1"
-        Me.VScrollBar1.Size = New System.Drawing.Size(17, 359)
+        Me.VScrollBar1.Size = New System.Drawing.Size(17, 471)
         Me.VScrollBar1.TabIndex = 1
         '
         'EditPanel
@@ -113,7 +113,7 @@ Partial Class PatternEdit
         Me.EditPanel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.EditPanel.Location = New System.Drawing.Point(0, 0)
         Me.EditPanel.Name = "EditPanel"
-        Me.EditPanel.Size = New System.Drawing.Size(409, 363)
+        Me.EditPanel.Size = New System.Drawing.Size(409, 475)
         Me.EditPanel.TabIndex = 2
         Me.EditPanel.TabStop = True
         '
@@ -315,7 +315,7 @@ Partial Class PatternEdit
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.Cancel_Button
-        Me.ClientSize = New System.Drawing.Size(524, 363)
+        Me.ClientSize = New System.Drawing.Size(524, 475)
         Me.Controls.Add(Me.Panel3)
         Me.Controls.Add(Me.ClearButton)
         Me.Controls.Add(Me.Panel2)
