@@ -146,7 +146,7 @@ Public Class PatternEdit
     End Function
     Private Sub ReadHex_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReadHex.Click
         Dim text As Byte
-        Dim sr As System.IO.StreamReader
+        Dim sr As System.IO.StreamReader = Nothing
         Dim posn As Integer = 0
 
         OpenFileDialog1.Filter = _
@@ -191,6 +191,7 @@ Public Class PatternEdit
                 VScrollBar1.Value = positionIndex
                 UpdatePage()
             Catch
+                If sr IsNot Nothing Then sr.Close()
                 MessageBox.Show("何か、エラーが起きました。")
             End Try
         End If

@@ -257,6 +257,7 @@ Public Class Sample2
             ' Playback restarts from the first step of the new pattern.
             AutoControl.AutoCount = 0
         End If
+        pEdit.Dispose()
 
     End Sub
 
@@ -280,5 +281,6 @@ Public Class Sample2
         Dim d As AboutDialog = New AboutDialog()
 
         d.ShowDialog()
+        d.Dispose()
     End Sub
 End Class
