@@ -152,6 +152,7 @@ Public Class ByteEdit
                     e.Graphics.DrawLine(bitPen, start - ImageGap \ 2, ImageSize.Height, start + ImageSize.Width + ImageGap \ 2, ImageSize.Height)
                 End If
             End If
+            bitPen.Dispose()
         Next
     End Sub
 

@@ -240,9 +240,9 @@ Public Class PortView
             ShowBit(i)
         Next
 
-        ' Eight images plus nine gaps, one half-gap at each end. With width 32 and gap 8 this
-        ' gives 256+72 = 328 before the offsets.
-        Me.Width = 8 * ImageSize.Width + 9 * ImageGap + m_leftOffset + m_rightOffset
+        ' Eight images plus eight gaps, one half-gap at each end. With width 32 and gap 8 this
+        ' gives 256+64 = 320 before the offsets.
+        Me.Width = 8 * ImageSize.Width + 8 * ImageGap + m_leftOffset + m_rightOffset
         If m_labelEnable Then
             ' With width 32, gap 4 and labels on, the height is 32+4+14+8 = 58.
             Me.Height = ImageSize.Height + LabelGap + 14 + 8
