@@ -181,9 +181,9 @@ Public Class PatternEdit
 
         OpenFileDialog1.Filter = "Text File|*.txt|All Files|*.*"
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim sr As System.IO.StreamReader = Nothing
             Try
                 Dim value As Byte
-                Dim sr As System.IO.StreamReader
                 sr = System.IO.File.OpenText(OpenFileDialog1.FileName)
 
                 ' The scan looks for "&", an uppercase "H", then exactly two hex digits. "&H3F"
@@ -219,6 +219,7 @@ Public Class PatternEdit
                 VScrollBar1.Value = positionIndex
                 UpdatePage()
             Catch
+                If sr IsNot Nothing Then sr.Close()
 
                 ' Values read before a failure stay in PortPattern, while DataSize keeps its old
                 ' value.
@@ -233,9 +234,9 @@ Public Class PatternEdit
         OpenFileDialog1.Filter = "Text File|*.txt|All Files|*.*"
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim sr As System.IO.StreamReader = Nothing
             Try
                 Dim value As Byte
-                Dim sr As System.IO.StreamReader
                 sr = System.IO.File.OpenText(OpenFileDialog1.FileName)
 
                 ' This is the same scan as ReadHex, keyed on "0" and a lowercase "x".
@@ -266,6 +267,7 @@ Public Class PatternEdit
                 VScrollBar1.Value = positionIndex
                 UpdatePage()
             Catch
+                If sr IsNot Nothing Then sr.Close()
 
                 MessageBox.Show("何か、エラーが起きました。")
             End Try

@@ -371,6 +371,7 @@ Public Class Sample3
             ' The count is reset so the new pattern starts from its first step.
             AutoControl.AutoCount = 0
         End If
+        editDialog.Dispose()
 
     End Sub
 
@@ -394,6 +395,7 @@ Public Class Sample3
 
         ToolTipLabel.Visible = False
         aboutForm.ShowDialog()
+        aboutForm.Dispose()
 
     End Sub
 
@@ -425,6 +427,7 @@ Public Class Sample3
                     Me.EditButton.Location = New System.Drawing.Point(18, 64)
                     Me.EditButton.Size = New System.Drawing.Size(8, 18)
                     Me.EditButton.BackgroundImage = CType(resources.GetObject("EditButton.BackgroundImage"), System.Drawing.Image)
+                    Me.EditButton.BackColor = System.Drawing.Color.Transparent
                     Me.SwitchButton.Location = New System.Drawing.Point(138, 64)
                     Me.SwitchButton.Size = New System.Drawing.Size(7, 14)
                     Me.CeramicButton.Location = New System.Drawing.Point(121, 81)
@@ -449,6 +452,8 @@ Public Class Sample3
                     ' ポートマーク表示位置の移動
                     Me.EditButton.Location = New System.Drawing.Point(31, 65)
                     Me.EditButton.Size = New System.Drawing.Size(8, 18)
+                    Me.EditButton.BackgroundImage = CType(resources.GetObject("EditButton.BackgroundImage"), System.Drawing.Image)
+                    Me.EditButton.BackColor = System.Drawing.Color.Transparent
                     Me.SwitchButton.Location = New System.Drawing.Point(138, 65)
                     Me.SwitchButton.Size = New System.Drawing.Size(7, 14)
                     Me.CeramicButton.Location = New System.Drawing.Point(121, 81)
