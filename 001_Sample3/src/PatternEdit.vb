@@ -23,7 +23,7 @@ Public Class PatternEdit
             patEdit(i).ImageGap = 4
             patEdit(i).Location = New Point(2, i * patEdit(i).Height + 2)
             EditPanel.Controls.Add(patEdit(i))
-            AddHandler patEdit(i).PortValueChanged, AddressOf PortViewEdit_PortValueChanged
+            AddHandler patEdit(i).PortValueChanged, AddressOf ByteEdit_PortValueChanged
         Next
         ResizePageView()
 
@@ -90,7 +90,7 @@ Public Class PatternEdit
         End If
     End Sub
 
-    Private Sub PortViewEdit_PortValueChanged(ByVal sender As PortView.ByteEdit, ByVal bitPosition As Integer)
+    Private Sub ByteEdit_PortValueChanged(ByVal sender As PortView.ByteEdit, ByVal bitPosition As Integer)
         Dim i As Integer = CInt(sender.Tag)
 
         patEdit(i).NotBit(bitPosition)

@@ -71,7 +71,7 @@ Public Class Sample3
         Me.Close()
     End Sub
 
-    Private Sub Sample2_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Sample3_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The flag is cleared first so both worker loops stop before the port goes away.
         ThreadContinue = False
         If SerialPort1.IsOpen Then
@@ -326,7 +326,7 @@ Public Class Sample3
     Private mouseOffset As Point
     Private isMouseDown As Boolean = False
 
-    Private Sub Form1_MouseDown(ByVal sender As Object, _
+    Private Sub Sample3_MouseDown(ByVal sender As Object, _
       ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown, _
       CopyrightLabel.MouseDown
 
@@ -336,7 +336,7 @@ Public Class Sample3
         End If
     End Sub
 
-    Private Sub Form1_MouseMove(ByVal sender As Object, _
+    Private Sub Sample3_MouseMove(ByVal sender As Object, _
         ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove, _
         CopyrightLabel.MouseMove
         If Me.isMouseDown Then
@@ -344,7 +344,7 @@ Public Class Sample3
         End If
     End Sub
 
-    Private Sub Form1_MouseUp(ByVal sender As Object, _
+    Private Sub Sample3_MouseUp(ByVal sender As Object, _
         ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp, _
         CopyrightLabel.MouseUp
         If e.Button = MouseButtons.Left Then

@@ -209,7 +209,7 @@ Public Class Sample2
 
     Private isMouseDown As Boolean = False
     Private mouseOffset As Point
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, CopyrightLabel.MouseDown, TitleLabel.MouseDown
+    Private Sub Sample2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, CopyrightLabel.MouseDown, TitleLabel.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             mouseOffset = Control.MousePosition
             ' The offset from the cursor to the form's corner is kept, so the form moves with the
@@ -220,7 +220,7 @@ Public Class Sample2
         End If
     End Sub
 
-    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove, CopyrightLabel.MouseMove, TitleLabel.MouseMove
+    Private Sub Sample2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove, CopyrightLabel.MouseMove, TitleLabel.MouseMove
         If isMouseDown Then
             ' マウスを動かしたときにフォームを移動させる
             Dim mousePos As Point
@@ -231,7 +231,7 @@ Public Class Sample2
 
     End Sub
 
-    Private Sub Form1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp, CopyrightLabel.MouseUp, TitleLabel.MouseUp
+    Private Sub Sample2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp, CopyrightLabel.MouseUp, TitleLabel.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Left Then
             isMouseDown = False
         End If

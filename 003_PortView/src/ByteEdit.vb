@@ -96,7 +96,7 @@ Public Class ByteEdit
         Next
     End Sub
 
-    Private Sub PortView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ByteEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LayoutComponent()
     End Sub
 
