@@ -1,10 +1,10 @@
 Public Class PatternEdit
     Public PortPatternSize As Integer = 0
     Public PortPattern As Byte() = New Byte(20000) {}
-    Private pagePerByte As Integer = 0
-    Private Const MAX_PAGEPERBYTE As Integer = 100
+    Private bytesPerPage As Integer = 0
+    Private Const MAX_BYTESPERPAGE As Integer = 100
     Private positionIndex As Integer = 0
-    Private patEdit(MAX_PAGEPERBYTE) As PortView.ByteEdit
+    Private patEdit(MAX_BYTESPERPAGE) As PortView.ByteEdit
     Private lastHeight As Integer = 0
     Private lastLoc As Point
 
@@ -15,7 +15,7 @@ Public Class PatternEdit
 
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
         Dim i As Integer
-        For i = 0 To (MAX_PAGEPERBYTE - 1)
+        For i = 0 To (MAX_BYTESPERPAGE - 1)
             patEdit(i) = New PortView.ByteEdit
             patEdit(i).Tag = i
             patEdit(i).LabelEnable = True
@@ -37,15 +37,15 @@ Public Class PatternEdit
         ' This is the number of rows that fit below the 2-pixel top margin. For example, a
         ' 362-pixel client area with 15-pixel rows gives 24.
         Dim newvalue As Integer = (EditPanel.ClientSize.Height - 2) \ patEdit(0).Height
-        ' UpdatePage fills pagePerByte + 1 of the MAX_PAGEPERBYTE rows, so a page holds at most
-        ' MAX_PAGEPERBYTE - 1.
-        If newvalue > MAX_PAGEPERBYTE - 1 Then newvalue = MAX_PAGEPERBYTE - 1
+        ' UpdatePage fills bytesPerPage + 1 of the MAX_BYTESPERPAGE rows, so a page holds at most
+        ' MAX_BYTESPERPAGE - 1.
+        If newvalue > MAX_BYTESPERPAGE - 1 Then newvalue = MAX_BYTESPERPAGE - 1
         If newvalue > 0 Then
-            pagePerByte = newvalue
-            VScrollBar1.LargeChange = pagePerByte
+            bytesPerPage = newvalue
+            VScrollBar1.LargeChange = bytesPerPage
             ' This keeps the last page from running past index 19999 when more rows fit.
-            If (positionIndex + pagePerByte) >= 20000 Then
-                positionIndex = 20000 - pagePerByte
+            If (positionIndex + bytesPerPage) >= 20000 Then
+                positionIndex = 20000 - bytesPerPage
             End If
         End If
     End Sub
@@ -53,9 +53,9 @@ Public Class PatternEdit
     Private Sub UpdatePage()
         Dim i As Integer
 
-        ' The loop is inclusive, so pagePerByte + 1 rows are filled. Rows that would pass index
+        ' The loop is inclusive, so bytesPerPage + 1 rows are filled. Rows that would pass index
         ' 19999 are hidden instead.
-        For i = 0 To pagePerByte
+        For i = 0 To bytesPerPage
             If (positionIndex + i) < 20000 Then
                 If Circle.Checked Then
                     patEdit(i).ImageForm = PortView.ByteEdit.ImageFormType.CIRCLE
@@ -82,9 +82,9 @@ Public Class PatternEdit
     End Sub
 
     Private Sub PatternEdit_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' pagePerByte stays 0 until the constructor calls ResizePageView. This skips Resize events
+        ' bytesPerPage stays 0 until the constructor calls ResizePageView. This skips Resize events
         ' raised while InitializeComponent sizes the form, before any row exists.
-        If pagePerByte > 0 Then
+        If bytesPerPage > 0 Then
             ResizePageView()
             UpdatePage()
         End If
@@ -113,8 +113,8 @@ Public Class PatternEdit
         positionIndex = CType(sender, ScrollBar).Value
         ' A dragged bar stops at Maximum - LargeChange + 1. The clamp keeps a full last page,
         ' ending at index 19999.
-        If positionIndex >= (20000 - pagePerByte) Then
-            positionIndex = 20000 - pagePerByte
+        If positionIndex >= (20000 - bytesPerPage) Then
+            positionIndex = 20000 - bytesPerPage
         End If
         UpdatePage()
     End Sub
@@ -123,8 +123,8 @@ Public Class PatternEdit
         ' This moves one byte toward the end of the data. The wheel calls it when scrolled toward
         ' the user.
         positionIndex += 1
-        If positionIndex >= (20000 - pagePerByte) Then
-            positionIndex = 20000 - pagePerByte
+        If positionIndex >= (20000 - bytesPerPage) Then
+            positionIndex = 20000 - bytesPerPage
         End If
         ' Assigning Value raises ValueChanged, which redraws when the value differs.
         VScrollBar1.Value = positionIndex
@@ -405,8 +405,8 @@ Public Class PatternEdit
 
     Private Sub Circle_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Circle.CheckedChanged, Rectangle.CheckedChanged, Square.CheckedChanged
         ' Circle is checked in the designer, which raises this event before the rows are created.
-        ' The pagePerByte test skips that call.
-        If pagePerByte > 0 Then
+        ' The bytesPerPage test skips that call.
+        If bytesPerPage > 0 Then
             UpdatePage()
         End If
     End Sub

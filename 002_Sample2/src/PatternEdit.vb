@@ -7,13 +7,13 @@ Public Class PatternEdit
     ''' </summary>
     Public PortPattern(20000) As Byte
 
-    Private pagePerByte As Integer = 38
+    Private bytesPerPage As Integer = 38
     Private positionIndex As Integer = 0
     ''' <summary>
-    ''' pagePerByte is declared above, so it is already 38 here. The array holds 39 slots, but New
+    ''' bytesPerPage is declared above, so it is already 38 here. The array holds 39 slots, but New
     ''' fills only 0 to 37.
     ''' </summary>
-    Private patEdit(pagePerByte) As PortViewEdit
+    Private patEdit(bytesPerPage) As PortViewEdit
 
     ''' <summary>
     ''' Reads from row 0 only. ImageAdd adds every image to all rows, so any row would give the same
@@ -26,7 +26,7 @@ Public Class PatternEdit
     End Property
 
     Public Sub ImageAdd(ByVal key As String, ByVal value As Image)
-        For i As Integer = 0 To pagePerByte - 1
+        For i As Integer = 0 To bytesPerPage - 1
             patEdit(i).ImageAdd(key, value)
         Next
     End Sub
@@ -37,7 +37,7 @@ Public Class PatternEdit
         InitializeComponent()
 
         ' InitializeComponent() を呼び出した後で初期化を追加します。
-        For i As Integer = 0 To pagePerByte - 1
+        For i As Integer = 0 To bytesPerPage - 1
             patEdit(i) = New PortViewEdit
             patEdit(i).Tag = i
             patEdit(i).LabelEnable = False
@@ -50,7 +50,7 @@ Public Class PatternEdit
             AddHandler patEdit(i).PortValueChanged, AddressOf PortViewEdit_PortValueChanged
         Next
         ' One large step moves by exactly one screen of rows.
-        VScrollBar1.LargeChange = pagePerByte
+        VScrollBar1.LargeChange = bytesPerPage
         VScrollBar1.Maximum = 20000
         DataSize.Maximum = 20000
     End Sub
@@ -61,7 +61,7 @@ Public Class PatternEdit
     ''' </summary>
     Private Sub PageUp()
         positionIndex += 5
-        If positionIndex >= (20000 - pagePerByte) Then positionIndex = 20000 - pagePerByte
+        If positionIndex >= (20000 - bytesPerPage) Then positionIndex = 20000 - bytesPerPage
         VScrollBar1.Value = positionIndex
     End Sub
     Private Sub PageDown()
@@ -71,7 +71,7 @@ Public Class PatternEdit
     End Sub
 
     Private Sub UpdatePage()
-        For i As Integer = 0 To pagePerByte - 1
+        For i As Integer = 0 To bytesPerPage - 1
             If positionIndex + i < 20000 Then
                 patEdit(i).ValuePosition = positionIndex + i
                 patEdit(i).Value = PortPattern(positionIndex + i)
@@ -118,7 +118,7 @@ Public Class PatternEdit
         positionIndex = CType(sender, ScrollBar).Value
         ' The last page must end at index 19999: 20000 - 38 = 19962 is the highest start, showing
         ' 19962 to 19999.
-        If positionIndex >= (20000 - pagePerByte) Then positionIndex = 20000 - pagePerByte
+        If positionIndex >= (20000 - bytesPerPage) Then positionIndex = 20000 - bytesPerPage
         UpdatePage()
     End Sub
 
@@ -145,7 +145,7 @@ Public Class PatternEdit
         End If
     End Function
     Private Sub ReadHex_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReadHex.Click
-        Dim text As Byte
+        Dim value As Byte
         Dim sr As System.IO.StreamReader = Nothing
         Dim posn As Integer = 0
 
@@ -156,20 +156,20 @@ Public Class PatternEdit
                 sr = System.IO.File.OpenText(OpenFileDialog1.FileName)
                 While sr.Peek >= 0
                     ' A character code above 255 overflows the Byte and ends in the Catch below.
-                    text = sr.Read()
+                    value = sr.Read()
                     ' Skips to the next '&'. Only an uppercase 'H' after it starts a byte,
                     ' matching the "&Hxx" format WriteHex writes.
-                    Do Until text = 38
+                    Do Until value = 38
                         If sr.Peek < 0 Then
                             Exit While
                         End If
-                        text = sr.Read()
+                        value = sr.Read()
                     Loop
                     If sr.Peek < 0 Then
                         Exit While
                     End If
-                    text = sr.Read()
-                    If text = 72 Then
+                    value = sr.Read()
+                    If value = 72 Then
                         If sr.Peek < 0 Then
                             Exit While
                         End If

@@ -174,12 +174,12 @@ Public Class Sample2
     '表示変更
 
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
-        Dim tol As Integer = e.ProgressPercentage
+        Dim val As Integer = e.ProgressPercentage
 
-        If ((tol And &HF00) = &H100) Then
-            PortBView.Value = CByte(tol And &HFF)
-        ElseIf ((tol And &HF00) = &H200) Then
-            PortDView.Value = CByte(tol And &HFF)
+        If ((val And &HF00) = &H100) Then
+            PortBView.Value = CByte(val And &HFF)
+        ElseIf ((val And &HF00) = &H200) Then
+            PortDView.Value = CByte(val And &HFF)
         End If
     End Sub
     Private Sub PortBView_PortValueChanged(ByVal sender As PortView.PortView, ByVal bitPosition As Integer) Handles PortBView.PortValueChanged
