@@ -124,7 +124,7 @@ Public Class AutoPattern
                 AutoCount = 0
             End If
         End If
-        PortValue = (PortPattern(AutoCount) And &HFF)
+        PortValue = PortPattern(AutoCount)
         ' Bit &H20 mirrors the byte and bit &H10 complements it. With both set, &HC0 comes out as
         ' &HFC.
         If (switch And &H20) <> 0 Then

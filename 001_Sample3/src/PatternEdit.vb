@@ -139,8 +139,7 @@ Public Class PatternEdit
     End Sub
 
     Private Sub PatternEdit_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
-        Dim i As Integer = e.Delta
-        If (i > 0) Then
+        If (e.Delta > 0) Then
             PageDown()
         Else
             PageUp()
@@ -320,7 +319,7 @@ Public Class PatternEdit
 
                 ' The output is "{ &H00, &H01, ... }" with a VB line continuation " _" after every
                 ' 16th value. ReadHex reads it back, since it only looks for "&H" pairs.
-                sw.Write("{ " & ((String.Format("&H{0:X2}", PortPattern(0)))))
+                sw.Write("{ " & String.Format("&H{0:X2}", PortPattern(0)))
                 For i = 1 To PortPatternSize - 1
                     sw.Write(String.Format(", &H{0:X2}", PortPattern(i)))
                     If (i + 1) Mod 16 = 0 Then
@@ -348,7 +347,7 @@ Public Class PatternEdit
 
                 ' This is the C-style form, with a plain line break every 16 values and a closing
                 ' "};". ReadHex2 reads it back.
-                sw.Write("{ " & (String.Format("0x{0:X2}", PortPattern(0))))
+                sw.Write("{ " & String.Format("0x{0:X2}", PortPattern(0)))
                 For i = 1 To PortPatternSize - 1
                     sw.Write(String.Format(", 0x{0:X2}", PortPattern(i)))
                     If (i + 1) Mod 16 = 0 Then

@@ -104,7 +104,7 @@ Public Class AutoPattern
                 AutoCount = 0
             End If
         End If
-        wportbuff = CByte(PortPattern(AutoCount) And &HFF)
+        wportbuff = PortPattern(AutoCount)
         '上位ビットによるマニピュレーション
         If (switch And &H20) <> 0 Then
             wportbuff = InvertByte(wportbuff)

@@ -90,8 +90,7 @@ Public Class PatternEdit
     End Sub
 
     Private Sub PatternEdit_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
-        Dim key_ As Integer = e.Delta
-        If key_ > 0 Then
+        If e.Delta > 0 Then
             PageDown()
         Else
             PageUp()
@@ -107,7 +106,7 @@ Public Class PatternEdit
 
     Private Sub PortViewEdit_PortValueChanged(ByVal sender As PortView.PortView, ByVal bitPosition As Integer)
         ' Tag holds the row number set in New, so the byte edited is positionIndex + row.
-        Dim cur As Integer = CType(sender, PortViewEdit).Tag
+        Dim cur As Integer = sender.Tag
         ' The handler flips the clicked bit itself, then copies the row's whole byte back into the
         ' pattern.
         patEdit(cur).NotBit(bitPosition)

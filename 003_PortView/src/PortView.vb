@@ -1,8 +1,8 @@
 Imports System.ComponentModel
 
 Public Class PortView
-    Public Const [BITOFF] As String = "BitOff"
-    Public Const [BITON] As String = "BitOn"
+    Public Const BITOFF As String = "BitOff"
+    Public Const BITON As String = "BitOn"
 
 #Region "Data Declare"
     Private m_bitValue As Byte
