@@ -1,6 +1,6 @@
 Public Class PatternEdit
     Public PortPatternSize As Integer = 0
-    Public PortPattern As Byte() = New Byte(20000) {}
+    Public PortPattern As Byte() = New Byte(AutoPattern.PATTERNBUFFSIZE) {}
     Private bytesPerPage As Integer = 0
     Private Const MAX_BYTESPERPAGE As Integer = 100
     Private positionIndex As Integer = 0
@@ -29,8 +29,8 @@ Public Class PatternEdit
 
         ' The designer sets 10000 for both. Raising them here lets the whole 20000-byte range be
         ' scrolled and sized.
-        VScrollBar1.Maximum = 20000
-        DataSize.Maximum = 20000
+        VScrollBar1.Maximum = AutoPattern.PATTERNBUFFSIZE
+        DataSize.Maximum = AutoPattern.PATTERNBUFFSIZE
     End Sub
 
     Protected Sub ResizePageView()
@@ -44,8 +44,8 @@ Public Class PatternEdit
             bytesPerPage = newvalue
             VScrollBar1.LargeChange = bytesPerPage
             ' This keeps the last page from running past index 19999 when more rows fit.
-            If (positionIndex + bytesPerPage) >= 20000 Then
-                positionIndex = 20000 - bytesPerPage
+            If (positionIndex + bytesPerPage) >= AutoPattern.PATTERNBUFFSIZE Then
+                positionIndex = AutoPattern.PATTERNBUFFSIZE - bytesPerPage
             End If
         End If
     End Sub
@@ -56,7 +56,7 @@ Public Class PatternEdit
         ' The loop is inclusive, so bytesPerPage + 1 rows are filled. Rows that would pass index
         ' 19999 are hidden instead.
         For i = 0 To bytesPerPage
-            If (positionIndex + i) < 20000 Then
+            If (positionIndex + i) < AutoPattern.PATTERNBUFFSIZE Then
                 If Circle.Checked Then
                     patEdit(i).ImageForm = PortView.ByteEdit.ImageFormType.CIRCLE
                 ElseIf Rectangle.Checked Then
@@ -113,8 +113,8 @@ Public Class PatternEdit
         positionIndex = CType(sender, ScrollBar).Value
         ' A dragged bar stops at Maximum - LargeChange + 1. The clamp keeps a full last page,
         ' ending at index 19999.
-        If positionIndex >= (20000 - bytesPerPage) Then
-            positionIndex = 20000 - bytesPerPage
+        If positionIndex >= (AutoPattern.PATTERNBUFFSIZE - bytesPerPage) Then
+            positionIndex = AutoPattern.PATTERNBUFFSIZE - bytesPerPage
         End If
         UpdatePage()
     End Sub
@@ -123,8 +123,8 @@ Public Class PatternEdit
         ' This moves one byte toward the end of the data. The wheel calls it when scrolled toward
         ' the user.
         positionIndex += 1
-        If positionIndex >= (20000 - bytesPerPage) Then
-            positionIndex = 20000 - bytesPerPage
+        If positionIndex >= (AutoPattern.PATTERNBUFFSIZE - bytesPerPage) Then
+            positionIndex = AutoPattern.PATTERNBUFFSIZE - bytesPerPage
         End If
         ' Assigning Value raises ValueChanged, which redraws when the value differs.
         VScrollBar1.Value = positionIndex
@@ -154,7 +154,7 @@ Public Class PatternEdit
     Private Sub ClearButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearButton.Click
         Dim i As Integer
 
-        For i = 0 To 20000
+        For i = 0 To AutoPattern.PATTERNBUFFSIZE
             PortPattern(i) = 0
         Next
 
@@ -210,7 +210,7 @@ Public Class PatternEdit
                     End If
 
                     ' Reading stops at 20000 values, the most DataSize allows.
-                    If (i >= 20000) Then Exit While
+                    If (i >= AutoPattern.PATTERNBUFFSIZE) Then Exit While
                 End While
                 sr.Close()
                 DataSize.Value = i
@@ -258,7 +258,7 @@ Public Class PatternEdit
                         i += 1
                     End If
 
-                    If i >= 20000 Then Exit While
+                    If i >= AutoPattern.PATTERNBUFFSIZE Then Exit While
                 End While
                 sr.Close()
                 DataSize.Value = i
@@ -289,7 +289,7 @@ Public Class PatternEdit
                 ' A length beyond the Integer range throws here and ends in the error message.
                 ' Longer files are cut to their first 20000 bytes.
                 size = CType(fs.Length, Integer)
-                If (size > 20000) Then size = 20000
+                If (size > AutoPattern.PATTERNBUFFSIZE) Then size = AutoPattern.PATTERNBUFFSIZE
 
                 For i = 0 To size - 1
                     PortPattern(i) = CByte(fs.ReadByte)

@@ -5,7 +5,7 @@ Public Class PatternEdit
     ''' VB bounds are inclusive, so this holds 20001 bytes (0 to 20000). Paging only reaches indices
     ''' 0 to 19999, while ClearButton clears all 20001.
     ''' </summary>
-    Public PortPattern(20000) As Byte
+    Public PortPattern(AutoPattern.PATTERNBUFFSIZE) As Byte
 
     Private bytesPerPage As Integer = 38
     Private positionIndex As Integer = 0
@@ -51,8 +51,8 @@ Public Class PatternEdit
         Next
         ' One large step moves by exactly one screen of rows.
         VScrollBar1.LargeChange = bytesPerPage
-        VScrollBar1.Maximum = 20000
-        DataSize.Maximum = 20000
+        VScrollBar1.Maximum = AutoPattern.PATTERNBUFFSIZE
+        DataSize.Maximum = AutoPattern.PATTERNBUFFSIZE
     End Sub
 
     ''' <summary>
@@ -61,7 +61,7 @@ Public Class PatternEdit
     ''' </summary>
     Private Sub PageUp()
         positionIndex += 5
-        If positionIndex >= (20000 - bytesPerPage) Then positionIndex = 20000 - bytesPerPage
+        If positionIndex >= (AutoPattern.PATTERNBUFFSIZE - bytesPerPage) Then positionIndex = AutoPattern.PATTERNBUFFSIZE - bytesPerPage
         VScrollBar1.Value = positionIndex
     End Sub
     Private Sub PageDown()
@@ -72,7 +72,7 @@ Public Class PatternEdit
 
     Private Sub UpdatePage()
         For i As Integer = 0 To bytesPerPage - 1
-            If positionIndex + i < 20000 Then
+            If positionIndex + i < AutoPattern.PATTERNBUFFSIZE Then
                 patEdit(i).ValuePosition = positionIndex + i
                 patEdit(i).Value = PortPattern(positionIndex + i)
             End If
@@ -117,7 +117,7 @@ Public Class PatternEdit
         positionIndex = CType(sender, ScrollBar).Value
         ' The last page must end at index 19999: 20000 - 38 = 19962 is the highest start, showing
         ' 19962 to 19999.
-        If positionIndex >= (20000 - bytesPerPage) Then positionIndex = 20000 - bytesPerPage
+        If positionIndex >= (AutoPattern.PATTERNBUFFSIZE - bytesPerPage) Then positionIndex = AutoPattern.PATTERNBUFFSIZE - bytesPerPage
         UpdatePage()
     End Sub
 
@@ -126,7 +126,7 @@ Public Class PatternEdit
     End Sub
 
     Private Sub ClearButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearButton.Click
-        For i As Integer = 0 To 20000
+        For i As Integer = 0 To AutoPattern.PATTERNBUFFSIZE
             PortPattern(i) = 0
         Next
         DataSize.Value = 0
@@ -180,7 +180,7 @@ Public Class PatternEdit
                         posn += 1
                     End If
                     ' Stops at 20000 bytes, even if the file holds more.
-                    If posn >= 20000 Then Exit While
+                    If posn >= AutoPattern.PATTERNBUFFSIZE Then Exit While
                 End While
                 sr.Close()
 
@@ -206,7 +206,7 @@ Public Class PatternEdit
             Try
                 fs = System.IO.File.Open(OpenFileDialog1.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 Dim dataLen As Integer = fs.Length
-                If dataLen > 20000 Then dataLen = 20000
+                If dataLen > AutoPattern.PATTERNBUFFSIZE Then dataLen = AutoPattern.PATTERNBUFFSIZE
                 For i As Integer = 0 To dataLen - 1
                     PortPattern(i) = fs.ReadByte()
                 Next

@@ -241,7 +241,7 @@ Public Class Sample2
         Dim pEdit As PatternEdit = New PatternEdit
 
         'コピー
-        For count As Integer = 0 To 20000
+        For count As Integer = 0 To AutoPattern.PATTERNBUFFSIZE
             pEdit.PortPattern(count) = AutoControl.PortPattern(count)
         Next
         pEdit.PortPatternSize = AutoControl.PortPatternSize
@@ -250,7 +250,7 @@ Public Class Sample2
         pEdit.ImageAdd("BitOn", ImageList1.Images("BitOn"))
         If (pEdit.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             '戻す
-            For count As Integer = 0 To 20000
+            For count As Integer = 0 To AutoPattern.PATTERNBUFFSIZE
                 AutoControl.PortPattern(count) = pEdit.PortPattern(count)
             Next
             AutoControl.PortPatternSize = pEdit.PortPatternSize
