@@ -1,6 +1,6 @@
 Imports System.Text
 
-''' <summary>Sample2's connection jobs, with the board stand-in at the other end of the cable.</summary>
+''' <summary>Sample2 connected, with the board stand-in at the other end of the cable.</summary>
 Public Class Sample2BoardTests
     Implements IDisposable
 

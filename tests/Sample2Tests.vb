@@ -2,7 +2,7 @@ Imports System.IO
 Imports PortView
 Imports Sample2
 
-''' <summary>Sample2's jobs without the board: each test starts the program's main form.</summary>
+''' <summary>Sample2 without the board: each test starts the program's main form.</summary>
 Public Class Sample2Tests
     Implements IDisposable
 

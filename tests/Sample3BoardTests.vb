@@ -1,6 +1,6 @@
 Imports System.Text
 
-''' <summary>Sample3's connection jobs, with the board stand-in at the other end of the cable.</summary>
+''' <summary>Sample3 connected, with the board stand-in at the other end of the cable.</summary>
 Public Class Sample3BoardTests
     Implements IDisposable
 

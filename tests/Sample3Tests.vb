@@ -2,7 +2,7 @@ Imports System.IO
 Imports PortView
 Imports Sample3
 
-''' <summary>Sample3's jobs without the board: each test starts the program's main form.</summary>
+''' <summary>Sample3 without the board: each test starts the program's main form.</summary>
 Public Class Sample3Tests
     Implements IDisposable
 
